@@ -1,0 +1,54 @@
+Public Class frmNewVersion
+
+    Private Sub cmdCerrar_Click(sender As Object, e As EventArgs)
+
+
+        End
+
+    End Sub
+
+    Private Sub LinkLabel1_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles LinkLabel1.LinkClicked
+
+        LinkLabel1.LinkVisited = True
+
+        'Aquí va su direccion de la pagina de descarga de la version.
+        System.Diagnostics.Process.Start("http://descargas.example/descargas/ActualizadorDsGestionPagos.exe")
+    End Sub
+
+    Private Sub frmNewVersion_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+
+        lblNumVersion.Text = NumVersionNew
+    End Sub
+
+    Private Sub cmdContinuar_Click(sender As Object, e As EventArgs) Handles cmdContinuar.Click
+
+        Me.Close()
+    End Sub
+
+    Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
+
+        Cursor.Current = Cursors.WaitCursor
+
+        Dim Ejecutable As String
+        Ejecutable = System.Environment.CurrentDirectory() & "\"
+
+        Dim valorx As Boolean = Descargar_Archivo("http://descargas.example/descargas/ActualizadorDsGestionPagos.exe", Ejecutable + "ActualizadorDsGestionPagos.exe")
+
+        If valorx = True Then
+
+            If System.IO.File.Exists(Ejecutable + "ActualizadorDsGestionPagos.exe") = True Then
+
+                System.Diagnostics.Process.Start(Ejecutable + "ActualizadorDsGestionPagos.exe")
+
+                Application.Exit()
+
+            End If
+
+        End If
+
+        Cursor.Current = Cursors.Default
+
+    End Sub
+
+
+End Class
