@@ -171,10 +171,10 @@ Partial Public Class frmEnvioEmail
         cellprestamoref.Border = 0
         cellprestamoasig.Border = 0
         cellprestamoded.Border = 0
-        cellprestamodesc1.backgroundcolor = BaseColor.LIGHT_GRAY
-        cellprestamoref.backgroundcolor = BaseColor.LIGHT_GRAY
-        cellprestamoasig.backgroundcolor = BaseColor.LIGHT_GRAY
-        cellprestamoded.backgroundcolor = BaseColor.LIGHT_GRAY
+        cellprestamodesc1.backgroundcolor = BaseColor.LightGray
+        cellprestamoref.backgroundcolor = BaseColor.LightGray
+        cellprestamoasig.backgroundcolor = BaseColor.LightGray
+        cellprestamoded.backgroundcolor = BaseColor.LightGray
 
         tablebodyPrestamo.addcell(cellprestamodesc1)
         tablebodyPrestamo.addcell(cellprestamoref)
@@ -285,9 +285,9 @@ Partial Public Class frmEnvioEmail
             cellseparador.Border = 0
             cellseparadorAsignaciones.Border = 0
             cellseparadorDeduciones.Border = 0
-            cellseparador.backgroundcolor = BaseColor.LIGHT_GRAY
-            cellseparadorAsignaciones.backgroundcolor = BaseColor.LIGHT_GRAY
-            cellseparadorDeduciones.backgroundcolor = BaseColor.LIGHT_GRAY
+            cellseparador.backgroundcolor = BaseColor.LightGray
+            cellseparadorAsignaciones.backgroundcolor = BaseColor.LightGray
+            cellseparadorDeduciones.backgroundcolor = BaseColor.LightGray
             tableSeparador.addcell(cellseparador)
             tableSeparador.addcell(cellseparadorAsignaciones)
             tableSeparador.addcell(cellseparadorDeduciones)

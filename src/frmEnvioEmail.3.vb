@@ -165,10 +165,10 @@ Partial Public Class frmEnvioEmail
         CellAsig.Border = 0
         CellDed.Border = 0
 
-        CellDescrip.backgroundcolor = BaseColor.LIGHT_GRAY
-        CellRef.backgroundcolor = BaseColor.LIGHT_GRAY
-        CellAsig.backgroundcolor = BaseColor.LIGHT_GRAY
-        CellDed.backgroundcolor = BaseColor.LIGHT_GRAY
+        CellDescrip.backgroundcolor = BaseColor.LightGray
+        CellRef.backgroundcolor = BaseColor.LightGray
+        CellAsig.backgroundcolor = BaseColor.LightGray
+        CellDed.backgroundcolor = BaseColor.LightGray
 
         tabla.addcell(CellDescrip)
         tabla.addcell(CellRef)
@@ -300,9 +300,9 @@ Partial Public Class frmEnvioEmail
             cellDt2.Border = 0
             cellDt3.Border = 0
 
-            cellDt1.backgroundcolor = BaseColor.LIGHT_GRAY
-            cellDt2.backgroundcolor = BaseColor.LIGHT_GRAY
-            cellDt3.backgroundcolor = BaseColor.LIGHT_GRAY
+            cellDt1.backgroundcolor = BaseColor.LightGray
+            cellDt2.backgroundcolor = BaseColor.LightGray
+            cellDt3.backgroundcolor = BaseColor.LightGray
 
             tblTotal.addcell(cellDt1)
             tblTotal.addcell(cellDt2)

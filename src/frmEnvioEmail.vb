@@ -259,10 +259,10 @@ Partial Public Class frmEnvioEmail
         cellDed.Border = 0
 
 
-        cellDescrip.backgroundcolor = BaseColor.LIGHT_GRAY
-        cellRef.backgroundcolor = BaseColor.LIGHT_GRAY
-        cellAsig.backgroundcolor = BaseColor.LIGHT_GRAY
-        cellDed.backgroundcolor = BaseColor.LIGHT_GRAY
+        cellDescrip.backgroundcolor = BaseColor.LightGray
+        cellRef.backgroundcolor = BaseColor.LightGray
+        cellAsig.backgroundcolor = BaseColor.LightGray
+        cellDed.backgroundcolor = BaseColor.LightGray
 
         tablaDet.addcell(cellDescrip)
         tablaDet.addcell(cellRef)
@@ -409,9 +409,9 @@ Partial Public Class frmEnvioEmail
             celltotalDed.Border = 0
 
 
-            celltotales.backgroundcolor = BaseColor.LIGHT_GRAY
-            celltotalAsig.backgroundcolor = BaseColor.LIGHT_GRAY
-            celltotalDed.backgroundcolor = BaseColor.LIGHT_GRAY
+            celltotales.backgroundcolor = BaseColor.LightGray
+            celltotalAsig.backgroundcolor = BaseColor.LightGray
+            celltotalDed.backgroundcolor = BaseColor.LightGray
 
 
             tablaFoot.addcell(celltotales)
