@@ -3,23 +3,23 @@ Module ModuleRecibos
     ' The lookups that the receipts print. Each returns "" (0 for amounts) when nothing is found.
 
     Function BuscarEmpresa(codsuc As String) As String
-        Return CStr(BuscarValor("SELECT DESCRIP FROM swnomsuc WHERE CODSUC = ?", CadenaConexSucursal, codsuc))
+        Return Convert.ToString(BuscarValor("SELECT DESCRIP FROM swnomsuc WHERE CODSUC = ?", CadenaConexSucursal, codsuc))
     End Function
 
     Function BuscarEmpresaD1(codsuc As String) As String
-        Return CStr(BuscarValor("SELECT DESCRIPD1 FROM swnomsuc WHERE CODSUC = ?", CadenaConexSucursal, codsuc))
+        Return Convert.ToString(BuscarValor("SELECT DESCRIPD1 FROM swnomsuc WHERE CODSUC = ?", CadenaConexSucursal, codsuc))
     End Function
 
     Function BuscarCargo(codcargo As String) As String
-        Return CStr(BuscarValor("SELECT DESCRIP FROM swnomcar WHERE CODCARGO = ?", CadenaConexSucursal, codcargo))
+        Return Convert.ToString(BuscarValor("SELECT DESCRIP FROM swnomcar WHERE CODCARGO = ?", CadenaConexSucursal, codcargo))
     End Function
 
     Function BuscarDep(coddir As String) As String
-        Return CStr(BuscarValor("SELECT DESCRIP FROM swnomdir WHERE CODDIR = ?", CadenaConexSucursal, coddir))
+        Return Convert.ToString(BuscarValor("SELECT DESCRIP FROM swnomdir WHERE CODDIR = ?", CadenaConexSucursal, coddir))
     End Function
 
     Function BuscarBan(codban As String) As String
-        Return CStr(BuscarValor("SELECT DESCRIP FROM swnomban WHERE CODBAN = ?", CadenaConexSucursal, codban))
+        Return Convert.ToString(BuscarValor("SELECT DESCRIP FROM swnomban WHERE CODBAN = ?", CadenaConexSucursal, codban))
     End Function
 
     Function BuscarDias(codnom As Object, ficha As String) As Integer
@@ -52,7 +52,7 @@ Module ModuleRecibos
     End Function
 
     Function BuscarFooter(codformat As Object) As String
-        Return CStr(BuscarValor("SELECT Footer FROM Ds_GestionPago_Format WHERE CodFormat = ?", CadenaConex, codformat))
+        Return Convert.ToString(BuscarValor("SELECT Footer FROM Ds_GestionPago_Format WHERE CodFormat = ?", CadenaConex, codformat))
     End Function
 
     ''' <summary>

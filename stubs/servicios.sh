@@ -16,7 +16,7 @@ odbcinst -q -d 2>/dev/null | grep -q "PostgreSQL Unicode" || need="$need unixodb
 if [ -n "$need" ]; then
   apt-get update -qq && DEBIAN_FRONTEND=noninteractive apt-get install -y -qq $need >/dev/null
 fi
-pg_ctlcluster 15 main start 2>/dev/null || pg_ctlcluster 15 main status >/dev/null
+pg_ctlcluster 15 main start >/dev/null 2>&1 || pg_ctlcluster 15 main status >/dev/null
 su postgres -c "psql -qtAc \"SELECT 1 FROM pg_roles WHERE rolname = 'rensatra'\"" | grep -q 1 ||
   su postgres -c "psql -qc \"CREATE ROLE rensatra LOGIN PASSWORD 'rensatra'\""
 for db in rensatra empresa1 empresa2; do
