@@ -6,6 +6,10 @@ if ! command -v mono >/dev/null || ! command -v Xvfb >/dev/null; then
   apt-get update -qq && DEBIAN_FRONTEND=noninteractive apt-get install -y -qq mono-complete xvfb >/dev/null
 fi
 bash stubs/servicios.sh
-[ -e /tmp/.X11-unix/X99 ] || { Xvfb :99 -screen 0 1280x1024x24 >/dev/null 2>&1 & sleep 2; }
-export DISPLAY=:99 MONO_IOMAP=all
+# A display of its own: Xvfb picks a free number and writes it when it is ready.
+pantalla=$(mktemp)
+Xvfb -displayfd 3 -screen 0 1280x1024x24 3>"$pantalla" >/dev/null 2>&1 &
+trap "kill $!" EXIT
+until [ -s "$pantalla" ]; do kill -0 $! || exit 1; sleep 0.2; done
+export DISPLAY=:$(cat "$pantalla") MONO_IOMAP=all
 dotnet test tests/RensaTra.Tests.vbproj
