@@ -18,7 +18,7 @@ Partial Public Class frmEnvioEmail
         ' same ficha in the same second share one path. FileMode.Create then overwrites the first.
         pathpdf = Environment.CurrentDirectory + "\Recibos\" + "Recibo_" + ficha + Format(Now, "HHmmss") + ".pdf"
         Dim documento As New Document(PageSize.LETTER)
-        documento.PageSize.Rotate()
+        documento.SetPageSize(documento.PageSize.Rotate())
         ' Metadata has to be set before documento.Open(); iText does not accept it once the
         ' document is open.
         documento.AddAuthor("Pedro Gómez")

@@ -16,7 +16,7 @@ Partial Public Class frmEnvioEmail
         pathpdf = Environment.CurrentDirectory + "\Recibos\" + "Recibo_" + ficha + Format(Now, "HHmmss") + ".pdf"
 
         Dim doc As New Document(PageSize.LETTER)
-        doc.PageSize.Rotate()
+        doc.SetPageSize(doc.PageSize.Rotate())
 
         doc.AddAuthor("Pedro Salas")
         doc.AddCreator("Pedro Salas")

@@ -26,7 +26,7 @@ Partial Public Class frmEnvioEmail
         ' Author, title and other metadata must be set before Open; iTextSharp rejects metadata
         ' once the document is open.
         Dim document As New Document(PageSize.LETTER)
-        document.PageSize.Rotate()
+        document.SetPageSize(document.PageSize.Rotate())
         document.AddAuthor("Pedro Rivas")
         document.AddCreator("Pedro Rivas")
         document.AddCreationDate()

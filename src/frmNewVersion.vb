@@ -36,7 +36,10 @@ Public Class frmNewVersion
 
         If valorx = True Then
 
-            If System.IO.File.Exists(Ejecutable + "ActualizadorDsGestionPagos.exe") = True Then
+            ' Only the updater whose SHA-256 App.config names is run; any other download is not.
+            If System.IO.File.Exists(Ejecutable + "ActualizadorDsGestionPagos.exe") = True AndAlso
+                String.Equals(BitConverter.ToString(Security.Cryptography.SHA256.Create().ComputeHash(IO.File.ReadAllBytes(Ejecutable + "ActualizadorDsGestionPagos.exe"))).Replace("-", ""),
+                              Configuration.ConfigurationManager.AppSettings("HashActualizador"), StringComparison.OrdinalIgnoreCase) Then
 
                 System.Diagnostics.Process.Start(Ejecutable + "ActualizadorDsGestionPagos.exe")
 
