@@ -57,9 +57,7 @@ Partial Public Class frmEnvioEmail
         Dim contenidotabtitulo As New Paragraph("", fuente)
 
         Dim celltitulotitulo As New PdfPCell(New Paragraph("Emitido el " & Format(Now, "dd/MM/yyyy"), fuente))
-        ' HorizontalAlignment uses the iTextSharp Element constants: 0 left, 1 center, 2 right, 3
-        ' justified.
-        celltitulotitulo.HorizontalAlignment = 2
+        celltitulotitulo.HorizontalAlignment = Element.ALIGN_RIGHT
         celltitulotitulo.VerticalAlignment = 1
         celltitulotitulo.Border = 0
 
@@ -80,7 +78,7 @@ Partial Public Class frmEnvioEmail
         fuente = New Font(FontFactory.GetFont("Courier", 12, iTextSharp.text.Font.BOLD))
 
         Dim celltitulo As New PdfPCell(New Paragraph(nombresuc, fuente))
-        celltitulo.HorizontalAlignment = 0
+        celltitulo.HorizontalAlignment = Element.ALIGN_LEFT
         celltitulo.VerticalAlignment = 1
         celltitulo.Border = 0
 
@@ -101,7 +99,7 @@ Partial Public Class frmEnvioEmail
         fuente = New Font(FontFactory.GetFont("Courier", 7, iTextSharp.text.Font.ITALIC))
 
         Dim celltitulo3 As New PdfPCell(New Paragraph(descripD1, fuente))
-        celltitulo3.HorizontalAlignment = 0
+        celltitulo3.HorizontalAlignment = Element.ALIGN_LEFT
         celltitulo3.VerticalAlignment = 1
         celltitulo3.Border = 0
 
@@ -119,7 +117,7 @@ Partial Public Class frmEnvioEmail
 
         ' The slip title is the display text of the selected format, not its value.
         Dim celltitulo4 As New PdfPCell(New Paragraph(cmbFormato.Text, fuente))
-        celltitulo4.HorizontalAlignment = 1
+        celltitulo4.HorizontalAlignment = Element.ALIGN_CENTER
         celltitulo4.VerticalAlignment = 1
         celltitulo4.Border = 0
 
@@ -136,14 +134,14 @@ Partial Public Class frmEnvioEmail
 
 
         Dim celltitulo5 As New PdfPCell(New Paragraph("Cédula y Nombre: " & cedula & " - " & nombre, fuente))
-        celltitulo5.HorizontalAlignment = 0
+        celltitulo5.HorizontalAlignment = Element.ALIGN_LEFT
         celltitulo5.VerticalAlignment = 1
         celltitulo5.Border = 0
 
         tablatitulo5.addcell(celltitulo5)
 
         celltitulo5 = New PdfPCell(New Paragraph("F. Ingreso: " & fechaingreso, fuente))
-        celltitulo5.HorizontalAlignment = 0
+        celltitulo5.HorizontalAlignment = Element.ALIGN_LEFT
         celltitulo5.VerticalAlignment = 1
         celltitulo5.Border = 0
 
@@ -154,7 +152,7 @@ Partial Public Class frmEnvioEmail
         Cargo = BuscarCargo(codcargo)
 
         celltitulo5 = New PdfPCell(New Paragraph("Cargo: " & Cargo, fuente))
-        celltitulo5.HorizontalAlignment = 0
+        celltitulo5.HorizontalAlignment = Element.ALIGN_LEFT
         celltitulo5.VerticalAlignment = 1
         celltitulo5.Border = 0
 
@@ -164,7 +162,7 @@ Partial Public Class frmEnvioEmail
         Dep = BuscarDep(coddir)
 
         celltitulo5 = New PdfPCell(New Paragraph("Departamento: " & Dep, fuente))
-        celltitulo5.HorizontalAlignment = 0
+        celltitulo5.HorizontalAlignment = Element.ALIGN_LEFT
         celltitulo5.VerticalAlignment = 1
         celltitulo5.Border = 0
 
@@ -175,7 +173,7 @@ Partial Public Class frmEnvioEmail
         NomBan = BuscarBan(codbancob)
 
         celltitulo5 = New PdfPCell(New Paragraph("Cuenta: " & NomBan & " - " & cuentacob, fuente))
-        celltitulo5.HorizontalAlignment = 0
+        celltitulo5.HorizontalAlignment = Element.ALIGN_LEFT
         celltitulo5.VerticalAlignment = 1
         celltitulo5.Border = 0
 
@@ -184,7 +182,7 @@ Partial Public Class frmEnvioEmail
         ' sueldo arrives as text. FormatNumber converts it with the current culture and throws if
         ' it is not numeric.
         celltitulo5 = New PdfPCell(New Paragraph("Salario Mensual Actual: " & FormatNumber(sueldo, 2) & " Bs.", fuente))
-        celltitulo5.HorizontalAlignment = 0
+        celltitulo5.HorizontalAlignment = Element.ALIGN_LEFT
         celltitulo5.VerticalAlignment = 1
         celltitulo5.Border = 0
 
@@ -192,7 +190,7 @@ Partial Public Class frmEnvioEmail
 
         ' Both accumulated figures are looked up by the selected payroll and this ficha.
         celltitulo5 = New PdfPCell(New Paragraph("Acumulado del Trabajador: Días: " & BuscarDias(cmbDetNomina.SelectedValue, ficha) & " Devengado para calculo: " & FormatNumber(BuscarDevengado(cmbDetNomina.SelectedValue, ficha), 2), fuente))
-        celltitulo5.HorizontalAlignment = 0
+        celltitulo5.HorizontalAlignment = Element.ALIGN_LEFT
         celltitulo5.VerticalAlignment = 1
         celltitulo5.Border = 0
 
@@ -212,7 +210,7 @@ Partial Public Class frmEnvioEmail
         fuente = New Font(FontFactory.GetFont("Courier", 8, iTextSharp.text.Font.BOLD))
 
         Dim celltitulo6 As New PdfPCell(New Paragraph("Periodo de Pago del " & FechaNom & " ", fuente))
-        celltitulo6.HorizontalAlignment = 2
+        celltitulo6.HorizontalAlignment = Element.ALIGN_RIGHT
         celltitulo6.VerticalAlignment = 1
         celltitulo6.Border = 0
 
@@ -241,16 +239,16 @@ Partial Public Class frmEnvioEmail
         Dim cellDed As New PdfPCell(New Paragraph("Ded Bs.", fuente))
 
 
-        cellDescrip.HorizontalAlignment = 0
+        cellDescrip.HorizontalAlignment = Element.ALIGN_LEFT
         cellDescrip.VerticalAlignment = 1
 
-        cellRef.HorizontalAlignment = 0
+        cellRef.HorizontalAlignment = Element.ALIGN_LEFT
         cellRef.VerticalAlignment = 1
 
 
-        cellAsig.HorizontalAlignment = 2
+        cellAsig.HorizontalAlignment = Element.ALIGN_RIGHT
         cellAsig.VerticalAlignment = 1
-        cellDed.HorizontalAlignment = 2
+        cellDed.HorizontalAlignment = Element.ALIGN_RIGHT
         cellDed.VerticalAlignment = 1
 
         cellDescrip.Border = 0
@@ -327,16 +325,16 @@ Partial Public Class frmEnvioEmail
                 Dim cellAsig2 As New PdfPCell(New Paragraph(IIf(dtDat.Rows(i).Item("Asignacion") = 0, "", IIf(dtDat.Rows(i).Item("Asignacion") < 0, dtDat.Rows(i).Item("Asignacion") * -1, dtDat.Rows(i).Item("Asignacion"))), fuente))
                 Dim cellDed2 As New PdfPCell(New Paragraph(IIf(dtDat.Rows(i).Item("Deduccion") = 0, "", IIf(dtDat.Rows(i).Item("Deduccion") < 0, dtDat.Rows(i).Item("Deduccion") * -1, dtDat.Rows(i).Item("Deduccion"))), fuente))
 
-                cellDescrip2.HorizontalAlignment = 0
+                cellDescrip2.HorizontalAlignment = Element.ALIGN_LEFT
                 cellDescrip2.VerticalAlignment = 1
 
-                cellRef2.HorizontalAlignment = 0
+                cellRef2.HorizontalAlignment = Element.ALIGN_LEFT
                 cellRef2.VerticalAlignment = 1
 
 
-                cellAsig2.HorizontalAlignment = 2
+                cellAsig2.HorizontalAlignment = Element.ALIGN_RIGHT
                 cellAsig2.VerticalAlignment = 1
-                cellDed2.HorizontalAlignment = 2
+                cellDed2.HorizontalAlignment = Element.ALIGN_RIGHT
                 cellDed2.VerticalAlignment = 1
 
                 cellDescrip2.Border = 0
@@ -396,12 +394,12 @@ Partial Public Class frmEnvioEmail
             ' The blank cell spans Descripción and Ref, so the two totals land under the Asig and
             ' Ded columns.
             celltotales.colspan = 2
-            celltotales.HorizontalAlignment = 0
+            celltotales.HorizontalAlignment = Element.ALIGN_LEFT
             celltotales.VerticalAlignment = 1
 
-            celltotalAsig.HorizontalAlignment = 2
+            celltotalAsig.HorizontalAlignment = Element.ALIGN_RIGHT
             celltotalAsig.VerticalAlignment = 1
-            celltotalDed.HorizontalAlignment = 2
+            celltotalDed.HorizontalAlignment = Element.ALIGN_RIGHT
             celltotalDed.VerticalAlignment = 1
 
             celltotales.Border = 0
@@ -439,11 +437,11 @@ Partial Public Class frmEnvioEmail
 
             celltotTEXT.colspan = 2
 
-            celltotales.HorizontalAlignment = 0
+            celltotales.HorizontalAlignment = Element.ALIGN_LEFT
             celltotales.VerticalAlignment = 1
-            celltotTEXT.HorizontalAlignment = 2
+            celltotTEXT.HorizontalAlignment = Element.ALIGN_RIGHT
             celltotTEXT.VerticalAlignment = 1
-            celltotalF.HorizontalAlignment = 2
+            celltotalF.HorizontalAlignment = Element.ALIGN_RIGHT
             celltotalF.VerticalAlignment = 1
 
             celltotales.Border = 0
@@ -464,7 +462,7 @@ Partial Public Class frmEnvioEmail
             fuente = New Font(FontFactory.GetFont("Courier", 8, iTextSharp.text.Font.ITALIC))
             celltotales = New PdfPCell(New Paragraph(letras, fuente))
             celltotales.colspan = 4
-            celltotales.HorizontalAlignment = 0
+            celltotales.HorizontalAlignment = Element.ALIGN_LEFT
             celltotales.VerticalAlignment = 1
             celltotales.Border = 0
             celltotales.backgroundcolor = BaseColor.WHITE
@@ -479,7 +477,7 @@ Partial Public Class frmEnvioEmail
             fuente = New Font(FontFactory.GetFont("Courier", 7, iTextSharp.text.Font.NORMAL))
             celltotales = New PdfPCell(New Paragraph(leyenda, fuente))
             celltotales.colspan = 4
-            celltotales.HorizontalAlignment = 3
+            celltotales.HorizontalAlignment = Element.ALIGN_JUSTIFIED
             celltotales.VerticalAlignment = 1
             celltotales.Border = 0
             celltotales.backgroundcolor = BaseColor.WHITE
@@ -490,7 +488,7 @@ Partial Public Class frmEnvioEmail
             fuente = New Font(FontFactory.GetFont("Courier", 9, iTextSharp.text.Font.NORMAL))
             celltotales = New PdfPCell(New Paragraph("RECIBI CONFORME", fuente))
             celltotales.colspan = 4
-            celltotales.HorizontalAlignment = 0
+            celltotales.HorizontalAlignment = Element.ALIGN_LEFT
             celltotales.VerticalAlignment = 1
             celltotales.Border = 0
             celltotales.backgroundcolor = BaseColor.WHITE
@@ -499,7 +497,7 @@ Partial Public Class frmEnvioEmail
 
             celltotales = New PdfPCell(New Paragraph("FIRMA:________________________________", fuente))
             celltotales.colspan = 4
-            celltotales.HorizontalAlignment = 0
+            celltotales.HorizontalAlignment = Element.ALIGN_LEFT
             celltotales.VerticalAlignment = 1
             celltotales.Border = 0
             celltotales.backgroundcolor = BaseColor.WHITE
@@ -508,7 +506,7 @@ Partial Public Class frmEnvioEmail
 
             celltotales = New PdfPCell(New Paragraph(cedula & " - " & nombre, fuente))
             celltotales.colspan = 4
-            celltotales.HorizontalAlignment = 0
+            celltotales.HorizontalAlignment = Element.ALIGN_LEFT
             celltotales.VerticalAlignment = 1
             celltotales.Border = 0
             celltotales.backgroundcolor = BaseColor.WHITE

@@ -43,7 +43,7 @@ Partial Public Class frmEnvioEmail
         Dim para As Paragraph = New Paragraph("", font)
 
         Dim CellHz As PdfPCell = New PdfPCell(New Paragraph("Emitido el " + Format(Now, "dd/MM/yyyy"), font))
-        CellHz.HorizontalAlignment = 2
+        CellHz.HorizontalAlignment = Element.ALIGN_RIGHT
         CellHz.VerticalAlignment = 1
         CellHz.Border = 0
         tblA.addcell(CellHz)
@@ -58,7 +58,7 @@ Partial Public Class frmEnvioEmail
         font = New Font(FontFactory.GetFont(FontFactory.COURIER, 12, Font.BOLD))
         Dim c1 As New PdfPCell(New Paragraph(Empresa, font))
 
-        c1.HorizontalAlignment = 0
+        c1.HorizontalAlignment = Element.ALIGN_LEFT
         c1.VerticalAlignment = 1
         c1.Border = 0
         t1.addcell(c1)
@@ -69,7 +69,7 @@ Partial Public Class frmEnvioEmail
         Dim DireccionSucD1 As String = BuscarEmpresaD1(codsuc)
         font = New Font(FontFactory.GetFont(FontFactory.COURIER, 7, Font.ITALIC))
         Dim c11 As New PdfPCell(New Paragraph(DireccionSucD1, font))
-        c11.HorizontalAlignment = 0
+        c11.HorizontalAlignment = Element.ALIGN_LEFT
         c11.VerticalAlignment = 1
         c11.Border = 0
         t11.addcell(c11)
@@ -79,7 +79,7 @@ Partial Public Class frmEnvioEmail
         t2.WidthPercentage = 100
         font = New Font(FontFactory.GetFont(FontFactory.COURIER, 12, Font.BOLD))
         Dim c2 As New PdfPCell(New Paragraph(cmbFormato.Text, font))
-        c2.HorizontalAlignment = 1
+        c2.HorizontalAlignment = Element.ALIGN_CENTER
         c2.VerticalAlignment = 1
         c2.Border = 0
         t2.addcell(c2)
@@ -89,36 +89,36 @@ Partial Public Class frmEnvioEmail
         t4.WidthPercentage = 100
         font = New Font(FontFactory.GetFont(FontFactory.COURIER, 10, Font.ITALIC))
         Dim c4 As New PdfPCell(New Paragraph("Cédula y Nombre: " + cedula + " - " + nombre, font))
-        c4.HorizontalAlignment = 0
+        c4.HorizontalAlignment = Element.ALIGN_LEFT
         c4.VerticalAlignment = 1
         c4.Border = 0
         t4.addcell(c4)
         c4 = New PdfPCell(New Paragraph("F. Ingreso: " + fechaingreso, font))
-        c4.HorizontalAlignment = 0
+        c4.HorizontalAlignment = Element.ALIGN_LEFT
         c4.VerticalAlignment = 1
         c4.Border = 0
         t4.addcell(c4)
         Dim Cargo As String = BuscarCargo(codcargo)
         c4 = New PdfPCell(New Paragraph("Cargo: " + Cargo, font))
-        c4.HorizontalAlignment = 0
+        c4.HorizontalAlignment = Element.ALIGN_LEFT
         c4.VerticalAlignment = 1
         c4.Border = 0
         t4.addcell(c4)
         Dim Dep As String = BuscarDep(coddir)
         c4 = New PdfPCell(New Paragraph("Departamento: " + Dep, font))
-        c4.HorizontalAlignment = 0
+        c4.HorizontalAlignment = Element.ALIGN_LEFT
         c4.VerticalAlignment = 1
         c4.Border = 0
         t4.addcell(c4)
         Dim banco As String = BuscarBan(codbancob)
         c4 = New PdfPCell(New Paragraph("Cuenta: " + banco + " - " + cuentacob, font))
-        c4.HorizontalAlignment = 0
+        c4.HorizontalAlignment = Element.ALIGN_LEFT
         c4.VerticalAlignment = 1
         c4.Border = 0
         t4.addcell(c4)
         ' sueldo must parse as a number, or FormatNumber throws.
         c4 = New PdfPCell(New Paragraph("Salario Mensual Actual: " + FormatNumber(sueldo, 2) + " Bs.", font))
-        c4.HorizontalAlignment = 0
+        c4.HorizontalAlignment = Element.ALIGN_LEFT
         c4.VerticalAlignment = 1
         c4.Border = 0
         t4.addcell(c4)
@@ -131,7 +131,7 @@ Partial Public Class frmEnvioEmail
         t5.WidthPercentage = 100
         font = New Font(FontFactory.GetFont(FontFactory.COURIER, 8, Font.BOLD))
         Dim c5 As New PdfPCell(New Paragraph("Periodo de Pago del " + fechaPago + " ", font))
-        c5.HorizontalAlignment = 2
+        c5.HorizontalAlignment = Element.ALIGN_RIGHT
         c5.VerticalAlignment = 1
         c5.Border = 0
         t5.addcell(c5)
@@ -151,13 +151,13 @@ Partial Public Class frmEnvioEmail
         Dim CellAsig As PdfPCell = New PdfPCell(New Paragraph("Asig Bs.", font))
         Dim CellDed As PdfPCell = New PdfPCell(New Paragraph("Ded Bs.", font))
 
-        CellDescrip.HorizontalAlignment = 0
+        CellDescrip.HorizontalAlignment = Element.ALIGN_LEFT
         CellDescrip.VerticalAlignment = 1
-        CellRef.HorizontalAlignment = 0
+        CellRef.HorizontalAlignment = Element.ALIGN_LEFT
         CellRef.VerticalAlignment = 1
-        CellAsig.HorizontalAlignment = 2
+        CellAsig.HorizontalAlignment = Element.ALIGN_RIGHT
         CellAsig.VerticalAlignment = 1
-        CellDed.HorizontalAlignment = 2
+        CellDed.HorizontalAlignment = Element.ALIGN_RIGHT
         CellDed.VerticalAlignment = 1
 
         CellDescrip.Border = 0
@@ -232,13 +232,13 @@ Partial Public Class frmEnvioEmail
                 cellAsig = New PdfPCell(New Paragraph(IIf(dt.Rows(i).Item("Asignacion") = 0, "", IIf(dt.Rows(i).Item("Asignacion") < 0, dt.Rows(i).Item("Asignacion") * (-1), (dt.Rows(i).Item("Asignacion")))), font))
                 cellDed = New PdfPCell(New Paragraph(IIf(dt.Rows(i).Item("Deduccion") = 0, "", IIf(dt.Rows(i).Item("Deduccion") < 0, dt.Rows(i).Item("Deduccion") * (-1), (dt.Rows(i).Item("Deduccion")))), font))
 
-                cellDesc.HorizontalAlignment = 0
+                cellDesc.HorizontalAlignment = Element.ALIGN_LEFT
                 cellDesc.VerticalAlignment = 1
-                cellRef.HorizontalAlignment = 0
+                cellRef.HorizontalAlignment = Element.ALIGN_LEFT
                 cellRef.VerticalAlignment = 1
-                cellAsig.HorizontalAlignment = 2
+                cellAsig.HorizontalAlignment = Element.ALIGN_RIGHT
                 cellAsig.VerticalAlignment = 1
-                cellDed.HorizontalAlignment = 2
+                cellDed.HorizontalAlignment = Element.ALIGN_RIGHT
                 cellDed.VerticalAlignment = 1
 
                 cellDesc.Border = 0
@@ -289,11 +289,11 @@ Partial Public Class frmEnvioEmail
             ' The blank cell spans two columns, so 2 + 1 + 1 fills the four-column row. PdfPTable
             ' does not render an incomplete row.
             cellDt1.colspan = 2
-            cellDt1.HorizontalAlignment = 0
+            cellDt1.HorizontalAlignment = Element.ALIGN_LEFT
             cellDt1.VerticalAlignment = 1
-            cellDt2.HorizontalAlignment = 2
+            cellDt2.HorizontalAlignment = Element.ALIGN_RIGHT
             cellDt2.VerticalAlignment = 1
-            cellDt3.HorizontalAlignment = 2
+            cellDt3.HorizontalAlignment = Element.ALIGN_RIGHT
             cellDt3.VerticalAlignment = 1
 
             cellDt1.Border = 0
@@ -326,11 +326,11 @@ Partial Public Class frmEnvioEmail
             ' The label spans the Ref and Asig columns, so the net amount sits under the
             ' deductions column: 1 + 2 + 1 = 4.
             cellTot2.colspan = 2
-            cellTot1.HorizontalAlignment = 0
+            cellTot1.HorizontalAlignment = Element.ALIGN_LEFT
             cellTot1.VerticalAlignment = 1
-            cellTot2.HorizontalAlignment = 2
+            cellTot2.HorizontalAlignment = Element.ALIGN_RIGHT
             cellTot2.VerticalAlignment = 1
-            cellTot3.HorizontalAlignment = 2
+            cellTot3.HorizontalAlignment = Element.ALIGN_RIGHT
             cellTot3.VerticalAlignment = 1
 
             cellTot1.Border = 0
@@ -351,7 +351,7 @@ Partial Public Class frmEnvioEmail
             ' From here on, each cell spans all four columns, so it forms a full-width row on its
             ' own.
             cellTot1.colspan = 4
-            cellTot1.HorizontalAlignment = 0
+            cellTot1.HorizontalAlignment = Element.ALIGN_LEFT
             cellTot1.VerticalAlignment = 1
 
             cellTot1.Border = 0
@@ -366,9 +366,7 @@ Partial Public Class frmEnvioEmail
             cellTot1 = New PdfPCell(New Paragraph(FooterTexto, font))
 
             cellTot1.colspan = 4
-            ' Alignment 3 justifies the footer text. Elsewhere 0 is left, 1 is centre and 2 is
-            ' right.
-            cellTot1.HorizontalAlignment = 3
+            cellTot1.HorizontalAlignment = Element.ALIGN_JUSTIFIED
             cellTot1.VerticalAlignment = 1
             cellTot1.Border = 0
             cellTot1.backgroundcolor = BaseColor.WHITE
@@ -379,7 +377,7 @@ Partial Public Class frmEnvioEmail
             cellTot1 = New PdfPCell(New Paragraph("RECIBI CONFORME", font))
 
             cellTot1.colspan = 4
-            cellTot1.HorizontalAlignment = 0
+            cellTot1.HorizontalAlignment = Element.ALIGN_LEFT
             cellTot1.VerticalAlignment = 1
             cellTot1.Border = 0
             cellTot1.backgroundcolor = BaseColor.WHITE
@@ -389,7 +387,7 @@ Partial Public Class frmEnvioEmail
             cellTot1 = New PdfPCell(New Paragraph("FIRMA:________________________________", font))
 
             cellTot1.colspan = 4
-            cellTot1.HorizontalAlignment = 0
+            cellTot1.HorizontalAlignment = Element.ALIGN_LEFT
             cellTot1.VerticalAlignment = 1
             cellTot1.Border = 0
             cellTot1.backgroundcolor = BaseColor.WHITE
@@ -399,7 +397,7 @@ Partial Public Class frmEnvioEmail
             cellTot1 = New PdfPCell(New Paragraph(cedula + " - " + nombre, font))
 
             cellTot1.colspan = 4
-            cellTot1.HorizontalAlignment = 0
+            cellTot1.HorizontalAlignment = Element.ALIGN_LEFT
             cellTot1.VerticalAlignment = 1
             cellTot1.Border = 0
             cellTot1.backgroundcolor = BaseColor.WHITE

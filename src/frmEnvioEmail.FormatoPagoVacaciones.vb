@@ -44,7 +44,7 @@ Partial Public Class frmEnvioEmail
         tableheader.WidthPercentage = 100
         parrafo = New Paragraph("", fuente)
         Dim cellheadertitle = New PdfPCell(New Paragraph("Emitido el " + Format(Now, "dd/MM/yyyy"), fuente))
-        cellheadertitle.HorizontalAlignment = 2 'Center 1 - Right 2
+        cellheadertitle.HorizontalAlignment = Element.ALIGN_RIGHT
         cellheadertitle.VerticalAlignment = 1
         cellheadertitle.Border = 0
         tableheader.addcell(cellheadertitle)
@@ -53,11 +53,9 @@ Partial Public Class frmEnvioEmail
         Dim nombreempresa As String = BuscarEmpresa(codsuc)
         Dim titulo1 = New PdfPTable(1)
         titulo1.WidthPercentage = 100
-        ' In iText's Font styles, 0 is normal, 1 is bold and 2 is italic. The later fonts in this
-        ' method use the same numbers.
-        fuente = New iTextSharp.text.Font(FontFactory.GetFont("Courier", 12, 1))
+        fuente = New iTextSharp.text.Font(FontFactory.GetFont("Courier", 12, iTextSharp.text.Font.BOLD))
         Dim titulo1_1 = New PdfPCell(New Paragraph(nombreempresa, fuente))
-        titulo1_1.HorizontalAlignment = 0 'Center 1 - Right 2
+        titulo1_1.HorizontalAlignment = Element.ALIGN_LEFT
         titulo1_1.VerticalAlignment = 1
         titulo1_1.Border = 0
         titulo1.addcell(titulo1_1)
@@ -66,9 +64,9 @@ Partial Public Class frmEnvioEmail
         Dim titulo1_nota = New PdfPTable(1)
         titulo1_nota.WidthPercentage = 100
         Dim nombreempresanota As String = BuscarEmpresaD1(codsuc)
-        fuente = New iTextSharp.text.Font(FontFactory.GetFont("Courier", 7, 2))
+        fuente = New iTextSharp.text.Font(FontFactory.GetFont("Courier", 7, iTextSharp.text.Font.ITALIC))
         Dim titulo1_2 = New PdfPCell(New Paragraph(nombreempresanota, fuente))
-        titulo1_2.HorizontalAlignment = 0 'Center 1 - Right 2
+        titulo1_2.HorizontalAlignment = Element.ALIGN_LEFT
         titulo1_2.VerticalAlignment = 1
         titulo1_2.Border = 0
         titulo1_nota.addcell(titulo1_2)
@@ -76,11 +74,11 @@ Partial Public Class frmEnvioEmail
 
         Dim titulo2 = New PdfPTable(1)
         titulo2.WidthPercentage = 100
-        fuente = New iTextSharp.text.Font(FontFactory.GetFont("Courier", 12, 1))
+        fuente = New iTextSharp.text.Font(FontFactory.GetFont("Courier", 12, iTextSharp.text.Font.BOLD))
         ' The visible text of the selected format is used as the receipt title. The footer further
         ' down is looked up by the same combo's SelectedValue.
         Dim titulo2_1 = New PdfPCell(New Paragraph(cmbFormato.Text, fuente))
-        titulo2_1.HorizontalAlignment = 1 'Center 1 - Right 2
+        titulo2_1.HorizontalAlignment = Element.ALIGN_CENTER
         titulo2_1.VerticalAlignment = 1
         titulo2_1.Border = 0
         titulo2.addcell(titulo2_1)
@@ -88,42 +86,42 @@ Partial Public Class frmEnvioEmail
 
         Dim titulo3 = New PdfPTable(1)
         titulo3.WidthPercentage = 100
-        fuente = New iTextSharp.text.Font(FontFactory.GetFont("Courier", 10, 2))
+        fuente = New iTextSharp.text.Font(FontFactory.GetFont("Courier", 10, iTextSharp.text.Font.ITALIC))
         Dim titulo3_1 = New PdfPCell(New Paragraph("Cédula y Nombre: " + cedula + " - " + nombre, fuente))
-        titulo3_1.HorizontalAlignment = 0 'Center 1 - Right 2
+        titulo3_1.HorizontalAlignment = Element.ALIGN_LEFT
         titulo3_1.VerticalAlignment = 1
         titulo3_1.Border = 0
         titulo3.addcell(titulo3_1)
 
         Dim titulo3_2 = New PdfPCell(New Paragraph("F. Ingreso: " + fechaingreso, fuente))
-        titulo3_2.HorizontalAlignment = 0 'Center 1 - Right 2
+        titulo3_2.HorizontalAlignment = Element.ALIGN_LEFT
         titulo3_2.VerticalAlignment = 1
         titulo3_2.Border = 0
         titulo3.addcell(titulo3_2)
 
         Dim nombrecargo As String = BuscarCargo(codcargo)
         Dim titulo3_3 = New PdfPCell(New Paragraph("Cargo: " + nombrecargo, fuente))
-        titulo3_3.HorizontalAlignment = 0 'Center 1 - Right 2
+        titulo3_3.HorizontalAlignment = Element.ALIGN_LEFT
         titulo3_3.VerticalAlignment = 1
         titulo3_3.Border = 0
         titulo3.addcell(titulo3_3)
 
         Dim nombredep As String = BuscarDep(coddir)
         Dim titulo3_4 = New PdfPCell(New Paragraph("Departamento: " + nombredep, fuente))
-        titulo3_4.HorizontalAlignment = 0 'Center 1 - Right 2
+        titulo3_4.HorizontalAlignment = Element.ALIGN_LEFT
         titulo3_4.VerticalAlignment = 1
         titulo3_4.Border = 0
         titulo3.addcell(titulo3_4)
 
         Dim nombrebancob As String = BuscarBan(codbancob)
         Dim titulo3_5 = New PdfPCell(New Paragraph("Cuenta: " + nombrebancob + " - " + cuentacob, fuente))
-        titulo3_5.HorizontalAlignment = 0 'Center 1 - Right 2
+        titulo3_5.HorizontalAlignment = Element.ALIGN_LEFT
         titulo3_5.VerticalAlignment = 1
         titulo3_5.Border = 0
         titulo3.addcell(titulo3_5)
 
         Dim titulo3_6 = New PdfPCell(New Paragraph("Salario Mensual Actual: " + FormatNumber(sueldo, 2) + " Bs.", fuente))
-        titulo3_6.HorizontalAlignment = 0 'Center 1 - Right 2
+        titulo3_6.HorizontalAlignment = Element.ALIGN_LEFT
         titulo3_6.VerticalAlignment = 1
         titulo3_6.Border = 0
         titulo3.addcell(titulo3_6)
@@ -138,9 +136,9 @@ Partial Public Class frmEnvioEmail
 
         Dim cabeceradespacho = New PdfPTable(1)
         cabeceradespacho.WidthPercentage = 100
-        fuente = New iTextSharp.text.Font(FontFactory.GetFont("Courier", 8, 1))
+        fuente = New iTextSharp.text.Font(FontFactory.GetFont("Courier", 8, iTextSharp.text.Font.BOLD))
         Dim cellcabecera = New PdfPCell(New Paragraph("Fecha Salida: " + FechaSalida + " | Fecha Final: " + FechaFinal + " | Fecha Reintegro: " + FechaReintegro + "", fuente))
-        cellcabecera.HorizontalAlignment = 2 'Center 1 - Right 2
+        cellcabecera.HorizontalAlignment = Element.ALIGN_RIGHT
         cellcabecera.VerticalAlignment = 1
         cellcabecera.Border = 0
         cabeceradespacho.addcell(cellcabecera)
@@ -154,18 +152,18 @@ Partial Public Class frmEnvioEmail
         ' stay equal.
         Dim widthsDescuento() As Single = New Single() {50, 20, 15, 15}
         tablebodyPrestamo.setWidths(widthsDescuento)
-        fuente = New iTextSharp.text.Font(FontFactory.GetFont("Courier", 10, 1))
+        fuente = New iTextSharp.text.Font(FontFactory.GetFont("Courier", 10, iTextSharp.text.Font.BOLD))
         Dim cellprestamodesc1 = New PdfPCell(New Paragraph("Descripción", fuente))
         Dim cellprestamoref = New PdfPCell(New Paragraph("Ref", fuente))
         Dim cellprestamoasig = New PdfPCell(New Paragraph("Asig Bs.", fuente))
         Dim cellprestamoded = New PdfPCell(New Paragraph("Ded Bs.", fuente))
-        cellprestamodesc1.HorizontalAlignment = 0 'Center 1 - Right 2
+        cellprestamodesc1.HorizontalAlignment = Element.ALIGN_LEFT
         cellprestamodesc1.VerticalAlignment = 1
-        cellprestamoref.HorizontalAlignment = 0 'Center 1 - Right 2
+        cellprestamoref.HorizontalAlignment = Element.ALIGN_LEFT
         cellprestamoref.VerticalAlignment = 1
-        cellprestamoasig.HorizontalAlignment = 2 'Center 1 - Right 2
+        cellprestamoasig.HorizontalAlignment = Element.ALIGN_RIGHT
         cellprestamoasig.VerticalAlignment = 1
-        cellprestamoded.HorizontalAlignment = 2 'Center 1 - Right 2
+        cellprestamoded.HorizontalAlignment = Element.ALIGN_RIGHT
         cellprestamoded.VerticalAlignment = 1
         cellprestamodesc1.Border = 0
         cellprestamoref.Border = 0
@@ -217,7 +215,7 @@ Partial Public Class frmEnvioEmail
                 totalAsignaciones = totalAsignaciones + asig
                 totalDeducciones = totalDeducciones + deduc
 
-                fuente = New iTextSharp.text.Font(FontFactory.GetFont("Courier", 8, 1))
+                fuente = New iTextSharp.text.Font(FontFactory.GetFont("Courier", 8, iTextSharp.text.Font.BOLD))
 
                 Dim celldescrip = New PdfPCell(New Paragraph(DrTable.Rows(i)("DESCRIP"), fuente))
                 Dim cellref = New PdfPCell(New Paragraph(DrTable.Rows(i)("Ref"), fuente))
@@ -227,13 +225,13 @@ Partial Public Class frmEnvioEmail
                 Dim cellded = New PdfPCell(New Paragraph(IIf(DrTable.Rows(i)("Deduccion") = 0, "", IIf(DrTable.Rows(i)("Deduccion") < 0, DrTable.Rows(i)("Deduccion") * -1, DrTable.Rows(i)("Deduccion"))), fuente))
 
 
-                celldescrip.HorizontalAlignment = 0 'Center 1 - Right 2
+                celldescrip.HorizontalAlignment = Element.ALIGN_LEFT
                 celldescrip.VerticalAlignment = 1
-                cellref.HorizontalAlignment = 0 'Center 1 - Right 2
+                cellref.HorizontalAlignment = Element.ALIGN_LEFT
                 cellref.VerticalAlignment = 1
-                cellasig.HorizontalAlignment = 2 'Center 1 - Right 2
+                cellasig.HorizontalAlignment = Element.ALIGN_RIGHT
                 cellasig.VerticalAlignment = 1
-                cellded.HorizontalAlignment = 2 'Center 1 - Right 2
+                cellded.HorizontalAlignment = Element.ALIGN_RIGHT
                 cellded.VerticalAlignment = 1
 
                 celldescrip.Border = 0
@@ -269,18 +267,18 @@ Partial Public Class frmEnvioEmail
             tableSeparador.WidthPercentage = 100
             Dim widthsSeparador() As Single = New Single() {50, 20, 15, 15}
             tableSeparador.setWidths(widthsSeparador)
-            fuente = New iTextSharp.text.Font(FontFactory.GetFont("Courier", 9, 1))
+            fuente = New iTextSharp.text.Font(FontFactory.GetFont("Courier", 9, iTextSharp.text.Font.BOLD))
             Dim cellseparador = New PdfPCell(New Paragraph("", fuente))
             Dim cellseparadorAsignaciones = New PdfPCell(New Paragraph(FormatNumber(totalAsignaciones, 2), fuente))
             Dim cellseparadorDeduciones = New PdfPCell(New Paragraph(FormatNumber(totalDeducciones, 2), fuente))
             ' The blank cell spans the description and Ref columns, so the two totals sit under
             ' Asig and Ded.
             cellseparador.colspan = 2
-            cellseparador.HorizontalAlignment = 0 'Center 1 - Right 2
+            cellseparador.HorizontalAlignment = Element.ALIGN_LEFT
             cellseparador.VerticalAlignment = 1
-            cellseparadorAsignaciones.HorizontalAlignment = 2 'Center 1 - Right 2
+            cellseparadorAsignaciones.HorizontalAlignment = Element.ALIGN_RIGHT
             cellseparadorAsignaciones.VerticalAlignment = 1
-            cellseparadorDeduciones.HorizontalAlignment = 2 'Center 1 - Right 2
+            cellseparadorDeduciones.HorizontalAlignment = Element.ALIGN_RIGHT
             cellseparadorDeduciones.VerticalAlignment = 1
             cellseparador.Border = 0
             cellseparadorAsignaciones.Border = 0
@@ -298,7 +296,7 @@ Partial Public Class frmEnvioEmail
             tableSeparadorTotal.WidthPercentage = 100
             Dim widthsSeparadorTotal() As Single = New Single() {50, 20, 15, 15}
             tableSeparadorTotal.setWidths(widthsSeparadorTotal)
-            fuente = New iTextSharp.text.Font(FontFactory.GetFont("Courier", 10, 1))
+            fuente = New iTextSharp.text.Font(FontFactory.GetFont("Courier", 10, iTextSharp.text.Font.BOLD))
             Dim cellseparadorblanco = New PdfPCell(New Paragraph("", fuente))
             Dim cellseparadorTotal = New PdfPCell(New Paragraph("Total a Cobrar Bs.", fuente))
             Dim cellseparadorTotalValor = New PdfPCell(New Paragraph(FormatNumber(vartotal, 2), fuente))
@@ -306,11 +304,11 @@ Partial Public Class frmEnvioEmail
             ' four-column row.
             cellseparadorTotal.colspan = 2
 
-            cellseparadorblanco.HorizontalAlignment = 0 'Center 1 - Right 2
+            cellseparadorblanco.HorizontalAlignment = Element.ALIGN_LEFT
             cellseparadorblanco.VerticalAlignment = 1
-            cellseparadorTotal.HorizontalAlignment = 2 'Center 1 - Right 2
+            cellseparadorTotal.HorizontalAlignment = Element.ALIGN_RIGHT
             cellseparadorTotal.VerticalAlignment = 1
-            cellseparadorTotalValor.HorizontalAlignment = 2 'Center 1 - Right 2
+            cellseparadorTotalValor.HorizontalAlignment = Element.ALIGN_RIGHT
             cellseparadorTotalValor.VerticalAlignment = 1
             cellseparadorblanco.Border = 0
             cellseparadorTotal.Border = 0
@@ -324,13 +322,13 @@ Partial Public Class frmEnvioEmail
             tableSeparadorTotal.addcell(cellseparadorTotalValor)
 
 
-            fuente = New iTextSharp.text.Font(FontFactory.GetFont("Courier", 8, 2))
+            fuente = New iTextSharp.text.Font(FontFactory.GetFont("Courier", 8, iTextSharp.text.Font.ITALIC))
             ' The previous cell is already in the table, so the variable is reused for each
             ' following full-width row.
             cellseparadorblanco = New PdfPCell(New Paragraph(textNumeros, fuente))
             cellseparadorblanco.colspan = 4
 
-            cellseparadorblanco.HorizontalAlignment = 0 'Center 1 - Right 2
+            cellseparadorblanco.HorizontalAlignment = Element.ALIGN_LEFT
             cellseparadorblanco.VerticalAlignment = 1
             cellseparadorblanco.Border = 0
             cellseparadorblanco.backgroundcolor = BaseColor.WHITE
@@ -339,23 +337,22 @@ Partial Public Class frmEnvioEmail
 
             Dim footerNomina As String = BuscarFooter(cmbFormato.SelectedValue)
 
-            fuente = New iTextSharp.text.Font(FontFactory.GetFont("Courier", 7, 0))
+            fuente = New iTextSharp.text.Font(FontFactory.GetFont("Courier", 7, iTextSharp.text.Font.NORMAL))
             cellseparadorblanco = New PdfPCell(New Paragraph(footerNomina, fuente))
             cellseparadorblanco.colspan = 4
 
-            ' Alignment 3 justifies the footer text across all four columns.
-            cellseparadorblanco.HorizontalAlignment = 3 'Center 1 - Right 2
+            cellseparadorblanco.HorizontalAlignment = Element.ALIGN_JUSTIFIED
             cellseparadorblanco.VerticalAlignment = 1
             cellseparadorblanco.Border = 0
             cellseparadorblanco.backgroundcolor = BaseColor.WHITE
 
             tableSeparadorTotal.addcell(cellseparadorblanco)
 
-            fuente = New iTextSharp.text.Font(FontFactory.GetFont("Courier", 9, 0))
+            fuente = New iTextSharp.text.Font(FontFactory.GetFont("Courier", 9, iTextSharp.text.Font.NORMAL))
             cellseparadorblanco = New PdfPCell(New Paragraph("RECIBI CONFORME", fuente))
             cellseparadorblanco.colspan = 4
 
-            cellseparadorblanco.HorizontalAlignment = 0 'Center 1 - Right 2
+            cellseparadorblanco.HorizontalAlignment = Element.ALIGN_LEFT
             cellseparadorblanco.VerticalAlignment = 1
             cellseparadorblanco.Border = 0
             cellseparadorblanco.backgroundcolor = BaseColor.WHITE
@@ -365,7 +362,7 @@ Partial Public Class frmEnvioEmail
             cellseparadorblanco = New PdfPCell(New Paragraph("FIRMA:________________________________", fuente))
             cellseparadorblanco.colspan = 4
 
-            cellseparadorblanco.HorizontalAlignment = 0 'Center 1 - Right 2
+            cellseparadorblanco.HorizontalAlignment = Element.ALIGN_LEFT
             cellseparadorblanco.VerticalAlignment = 1
             cellseparadorblanco.Border = 0
             cellseparadorblanco.backgroundcolor = BaseColor.WHITE
@@ -376,7 +373,7 @@ Partial Public Class frmEnvioEmail
             cellseparadorblanco = New PdfPCell(New Paragraph(cedula + " - " + nombre, fuente))
             cellseparadorblanco.colspan = 4
 
-            cellseparadorblanco.HorizontalAlignment = 0 'Center 1 - Right 2
+            cellseparadorblanco.HorizontalAlignment = Element.ALIGN_LEFT
             cellseparadorblanco.VerticalAlignment = 1
             cellseparadorblanco.Border = 0
             cellseparadorblanco.backgroundcolor = BaseColor.WHITE
