@@ -43,18 +43,10 @@ Partial Public Class frmEnvioEmail
         ' the page in the order they are added.
         document.Open()
 
-        Dim logo As String
-
-        logo = Application.StartupPath.ToString
-
-        logo = logo.Substring(0, (logo.Length - 4))
-
         Dim fuente As New Font(FontFactory.GetFont("Courier", 8, iTextSharp.text.Font.NORMAL))
         Dim tablatitulo As New PdfPTable(1)
 
         tablatitulo.WidthPercentage = 100
-
-        Dim contenidotabtitulo As New Paragraph("", fuente)
 
         Dim celltitulotitulo As New PdfPCell(New Paragraph("Emitido el " & Format(Now, "dd/MM/yyyy"), fuente))
         celltitulotitulo.HorizontalAlignment = Element.ALIGN_RIGHT

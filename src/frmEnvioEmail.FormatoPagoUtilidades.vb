@@ -32,15 +32,11 @@ Partial Public Class frmEnvioEmail
 
         doc.Open()
 
-        Dim rutalogo As String = Application.StartupPath.ToString
-        rutalogo = rutalogo.Substring(0, rutalogo.Length - 4)
-
         Dim font As Font = New Font(FontFactory.GetFont(FontFactory.COURIER, 8, Font.NORMAL))
 
 
         Dim tblA As New PdfPTable(1)
         tblA.WidthPercentage = 100
-        Dim para As Paragraph = New Paragraph("", font)
 
         Dim CellHz As PdfPCell = New PdfPCell(New Paragraph("Emitido el " + Format(Now, "dd/MM/yyyy"), font))
         CellHz.HorizontalAlignment = Element.ALIGN_RIGHT

@@ -35,14 +35,10 @@ Partial Public Class frmEnvioEmail
 
         ' Nothing can be added to the document before Open.
         documento.Open()
-        Dim Vruta As String = Application.StartupPath.ToString()
-        Vruta = Vruta.Substring(0, Vruta.Length - 4)
-        Dim parrafo As Paragraph
         Dim fuente As iTextSharp.text.Font = New iTextSharp.text.Font(FontFactory.GetFont("Courier", 8, iTextSharp.text.Font.NORMAL))
 
         Dim tableheader = New PdfPTable(1)
         tableheader.WidthPercentage = 100
-        parrafo = New Paragraph("", fuente)
         Dim cellheadertitle = New PdfPCell(New Paragraph("Emitido el " + Format(Now, "dd/MM/yyyy"), fuente))
         cellheadertitle.HorizontalAlignment = Element.ALIGN_RIGHT
         cellheadertitle.VerticalAlignment = 1
@@ -204,7 +200,6 @@ Partial Public Class frmEnvioEmail
             tablebodyTitulo.setWidths(widthsTitulo)
             Dim totalAsignaciones As Decimal = 0
             Dim totalDeducciones As Decimal = 0
-            Dim totalCobrar As Double = 0
             For i As Integer = 0 To DrTable.Rows.Count - 1
 
                 ' Signs are dropped and amounts are rounded to two decimals before they are
