@@ -205,7 +205,7 @@ Partial Public Class frmEnvioEmail
 
             Dim cellDesc As PdfPCell
 
-            Dim TotalAsign As Double = 0
+            Dim TotalCobrar As Double = 0
             Dim TAsign As Decimal = 0
             Dim TDed As Decimal = 0
 
@@ -258,16 +258,16 @@ Partial Public Class frmEnvioEmail
             ' Net equals assignments minus deductions, both already rounded to two decimals, so
             ' the fraction always has two digits. For example, 1500.75 - 200.50 = 1300.25 gives
             ' 1300 and 0.25, and the text reads "CON 25/100".
-            TotalAsign = TAsign - TDed
+            TotalCobrar = TAsign - TDed
             ' Int rounds toward negative infinity, so a negative net such as -5.25 splits into -6
             ' and 0.75.
-            Dim vaux2 As Integer = Int(TotalAsign)
-            Dim vaux3 As Double = TotalAsign - vaux2
+            Dim Entero As Integer = Int(TotalCobrar)
+            Dim Decimales As Double = TotalCobrar - Entero
 
             ' "0.00" trims floating-point noise from the Double subtraction, and Right(..., 2)
             ' keeps the cents digits, so "0.25" becomes "25".
-            Dim vaux4 As String = Format(vaux3, "0.00")
-            Dim resultLetras As String = "*** Son " + Num2Text(vaux2) + " CON " + Strings.Right(vaux4, 2) + "/100 Bolívares *** "
+            Dim Centavos As String = Format(Decimales, "0.00")
+            Dim resultLetras As String = "*** Son " + Num2Text(Entero) + " CON " + Strings.Right(Centavos, 2) + "/100 Bolívares *** "
 
             Dim tblTotal As New PdfPTable(4)
             tblTotal.WidthPercentage = 100
@@ -317,7 +317,7 @@ Partial Public Class frmEnvioEmail
             font = New Font(FontFactory.GetFont(FontFactory.COURIER, 10, Font.BOLD))
             cellTot1 = New PdfPCell(New Paragraph("", font))
             cellTot2 = New PdfPCell(New Paragraph("Total a Cobrar Bs.", font))
-            cellTot3 = New PdfPCell(New Paragraph(FormatNumber(TotalAsign, 2), font))
+            cellTot3 = New PdfPCell(New Paragraph(FormatNumber(TotalCobrar, 2), font))
 
             ' The label spans the Ref and Asig columns, so the net amount sits under the
             ' deductions column: 1 + 2 + 1 = 4.
