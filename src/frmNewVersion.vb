@@ -29,19 +29,19 @@ Public Class frmNewVersion
 
         Cursor.Current = Cursors.WaitCursor
 
-        Dim Ejecutable As String
-        Ejecutable = System.Environment.CurrentDirectory() & "\"
+        Dim Carpeta As String
+        Carpeta = System.Environment.CurrentDirectory() & "\"
 
-        Dim valorx As Boolean = Descargar_Archivo("http://descargas.example/descargas/ActualizadorDsGestionPagos.exe", Ejecutable + "ActualizadorDsGestionPagos.exe")
+        Dim Descargado As Boolean = Descargar_Archivo("http://descargas.example/descargas/ActualizadorDsGestionPagos.exe", Carpeta + "ActualizadorDsGestionPagos.exe")
 
-        If valorx = True Then
+        If Descargado Then
 
             ' Only the updater whose SHA-256 App.config names is run; any other download is not.
-            If System.IO.File.Exists(Ejecutable + "ActualizadorDsGestionPagos.exe") = True AndAlso
-                String.Equals(BitConverter.ToString(Security.Cryptography.SHA256.Create().ComputeHash(IO.File.ReadAllBytes(Ejecutable + "ActualizadorDsGestionPagos.exe"))).Replace("-", ""),
+            If System.IO.File.Exists(Carpeta + "ActualizadorDsGestionPagos.exe") = True AndAlso
+                String.Equals(BitConverter.ToString(Security.Cryptography.SHA256.Create().ComputeHash(IO.File.ReadAllBytes(Carpeta + "ActualizadorDsGestionPagos.exe"))).Replace("-", ""),
                               Configuration.ConfigurationManager.AppSettings("HashActualizador"), StringComparison.OrdinalIgnoreCase) Then
 
-                System.Diagnostics.Process.Start(Ejecutable + "ActualizadorDsGestionPagos.exe")
+                System.Diagnostics.Process.Start(Carpeta + "ActualizadorDsGestionPagos.exe")
 
                 Application.Exit()
 
