@@ -93,11 +93,11 @@ Partial Public Class frmEnvioEmail
 
 
         pathpdf = System.Environment.CurrentDirectory + "\Recibos\" + "Recibo_" + ficha + ".pdf"
-        Dim d As String = System.Environment.CurrentDirectory + "\Recibos\" + "Recibo_" + ficha + ".txt"
-        Dim textoRTF As String = My.Computer.FileSystem.ReadAllText(d)
+        Dim rutaTexto As String = System.Environment.CurrentDirectory + "\Recibos\" + "Recibo_" + ficha + ".txt"
+        Dim texto As String = My.Computer.FileSystem.ReadAllText(rutaTexto)
 
 
-        If textoRTF = "" Then
+        If texto = "" Then
 
             MsgBox("Debe introducir el texto a convertir a PDF.", vbExclamation)
 
@@ -122,7 +122,7 @@ Partial Public Class frmEnvioEmail
             doc.Open()
 
 
-            doc.Add(New Paragraph(textoRTF, iTextSharp.text.FontFactory.GetFont("Times", 11, iTextSharp.text.Font.NORMAL)))
+            doc.Add(New Paragraph(texto, iTextSharp.text.FontFactory.GetFont("Times", 11, iTextSharp.text.Font.NORMAL)))
 
             doc.AddAuthor("Luis Pérez")
             doc.AddCreator("Desarrollos Ejemplo 2015")
