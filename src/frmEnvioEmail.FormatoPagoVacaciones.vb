@@ -130,54 +130,54 @@ Partial Public Class frmEnvioEmail
         Dim FechaFinal As String = BuscarFechaVacFinal(cmbDetNomina.SelectedValue, ficha)
         Dim FechaReintegro As String = BuscarFechaVacReintegro(cmbDetNomina.SelectedValue, ficha)
 
-        Dim cabeceradespacho = New PdfPTable(1)
-        cabeceradespacho.WidthPercentage = 100
+        Dim cabecerafechas = New PdfPTable(1)
+        cabecerafechas.WidthPercentage = 100
         fuente = New iTextSharp.text.Font(FontFactory.GetFont("Courier", 8, iTextSharp.text.Font.BOLD))
         Dim cellcabecera = New PdfPCell(New Paragraph("Fecha Salida: " + FechaSalida + " | Fecha Final: " + FechaFinal + " | Fecha Reintegro: " + FechaReintegro + "", fuente))
         cellcabecera.HorizontalAlignment = Element.ALIGN_RIGHT
         cellcabecera.VerticalAlignment = 1
         cellcabecera.Border = 0
-        cabeceradespacho.addcell(cellcabecera)
-        documento.Add(cabeceradespacho)
+        cabecerafechas.addcell(cellcabecera)
+        documento.Add(cabecerafechas)
 
         'Cuerpo de la nomina
-        Dim tablebodyPrestamo = New PdfPTable(4)
-        tablebodyPrestamo.WidthPercentage = 100
+        Dim tablebodyEncabezado = New PdfPTable(4)
+        tablebodyEncabezado.WidthPercentage = 100
         ' These relative widths are shared by every four-column table below. The header, detail
         ' lines and totals are separate tables, so their columns only line up while these arrays
         ' stay equal.
-        Dim widthsDescuento() As Single = New Single() {50, 20, 15, 15}
-        tablebodyPrestamo.setWidths(widthsDescuento)
+        Dim widthsEncabezado() As Single = New Single() {50, 20, 15, 15}
+        tablebodyEncabezado.setWidths(widthsEncabezado)
         fuente = New iTextSharp.text.Font(FontFactory.GetFont("Courier", 10, iTextSharp.text.Font.BOLD))
-        Dim cellprestamodesc1 = New PdfPCell(New Paragraph("Descripción", fuente))
-        Dim cellprestamoref = New PdfPCell(New Paragraph("Ref", fuente))
-        Dim cellprestamoasig = New PdfPCell(New Paragraph("Asig Bs.", fuente))
-        Dim cellprestamoded = New PdfPCell(New Paragraph("Ded Bs.", fuente))
-        cellprestamodesc1.HorizontalAlignment = Element.ALIGN_LEFT
-        cellprestamodesc1.VerticalAlignment = 1
-        cellprestamoref.HorizontalAlignment = Element.ALIGN_LEFT
-        cellprestamoref.VerticalAlignment = 1
-        cellprestamoasig.HorizontalAlignment = Element.ALIGN_RIGHT
-        cellprestamoasig.VerticalAlignment = 1
-        cellprestamoded.HorizontalAlignment = Element.ALIGN_RIGHT
-        cellprestamoded.VerticalAlignment = 1
-        cellprestamodesc1.Border = 0
-        cellprestamoref.Border = 0
-        cellprestamoasig.Border = 0
-        cellprestamoded.Border = 0
-        cellprestamodesc1.backgroundcolor = BaseColor.LightGray
-        cellprestamoref.backgroundcolor = BaseColor.LightGray
-        cellprestamoasig.backgroundcolor = BaseColor.LightGray
-        cellprestamoded.backgroundcolor = BaseColor.LightGray
+        Dim cellencabezadodesc = New PdfPCell(New Paragraph("Descripción", fuente))
+        Dim cellencabezadoref = New PdfPCell(New Paragraph("Ref", fuente))
+        Dim cellencabezadoasig = New PdfPCell(New Paragraph("Asig Bs.", fuente))
+        Dim cellencabezadoded = New PdfPCell(New Paragraph("Ded Bs.", fuente))
+        cellencabezadodesc.HorizontalAlignment = Element.ALIGN_LEFT
+        cellencabezadodesc.VerticalAlignment = 1
+        cellencabezadoref.HorizontalAlignment = Element.ALIGN_LEFT
+        cellencabezadoref.VerticalAlignment = 1
+        cellencabezadoasig.HorizontalAlignment = Element.ALIGN_RIGHT
+        cellencabezadoasig.VerticalAlignment = 1
+        cellencabezadoded.HorizontalAlignment = Element.ALIGN_RIGHT
+        cellencabezadoded.VerticalAlignment = 1
+        cellencabezadodesc.Border = 0
+        cellencabezadoref.Border = 0
+        cellencabezadoasig.Border = 0
+        cellencabezadoded.Border = 0
+        cellencabezadodesc.backgroundcolor = BaseColor.LightGray
+        cellencabezadoref.backgroundcolor = BaseColor.LightGray
+        cellencabezadoasig.backgroundcolor = BaseColor.LightGray
+        cellencabezadoded.backgroundcolor = BaseColor.LightGray
 
-        tablebodyPrestamo.addcell(cellprestamodesc1)
-        tablebodyPrestamo.addcell(cellprestamoref)
-        tablebodyPrestamo.addcell(cellprestamoasig)
-        tablebodyPrestamo.addcell(cellprestamoded)
+        tablebodyEncabezado.addcell(cellencabezadodesc)
+        tablebodyEncabezado.addcell(cellencabezadoref)
+        tablebodyEncabezado.addcell(cellencabezadoasig)
+        tablebodyEncabezado.addcell(cellencabezadoded)
 
 
         ' The column header is added even when the query below finds no lines.
-        documento.Add(tablebodyPrestamo)
+        documento.Add(tablebodyEncabezado)
 
         Dim consulta As String = ""
         ' Only printable assignment (A) and deduction (D) concepts are read. Each row carries its
